@@ -1,8 +1,15 @@
 Imports System.Windows
 Imports System.Windows.Controls
 
+' Themes/Generic.xaml in this assembly gives the control its look.
+<Assembly: ThemeInfo(ResourceDictionaryLocation.None, ResourceDictionaryLocation.SourceAssembly)>
+
 Public Class TextBoxWithWatetmark
     Inherits TextBox
+
+    Shared Sub New()
+        DefaultStyleKeyProperty.OverrideMetadata(GetType(TextBoxWithWatetmark), New FrameworkPropertyMetadata(GetType(TextBoxWithWatetmark)))
+    End Sub
 
     ''' <summary>
     ''' This is a dependency property so styles, templates and bindings can set it. It defaults to
