@@ -11,9 +11,9 @@ Public Class OpenUrlModel
         _OpenUrlCommand = New OpenUrlCommand(Sub(Arg As OpenUrlParamter)
                                                  Try
                                                      ' If Arg is Nothing or the start fails, this line
-                                                     ' throws, and the empty Catch swallows it, so the
+                                                     ' throws, and the Catch shows why, so the
                                                      ' shutdown step is skipped.
-                                                     Process.Start(GetDefaultWebBrowser.BrowserPath(), Arg.Url)
+                                                     Process.Start(GetDefaultWebBrowser.BrowserPath(), Arg.Url)?.Dispose()
                                                      If Arg.WillExit Then
                                                          ' Shutdown runs on the UI dispatcher, and only after
                                                          ' the browser process started without throwing.
@@ -23,7 +23,7 @@ Public Class OpenUrlModel
                                                      End If
 
                                                  Catch ex As Exception
-
+                                                     MessageBox.Show(ex.Message)
                                                  End Try
                                              End Sub)
     End Sub

@@ -66,7 +66,7 @@ Public Class PointProgressBar
 
     Private Sub userControl_IsVisibleChanged(sender As Object, e As DependencyPropertyChangedEventArgs)
         Try
-            If (Me.Visibility = Windows.Visibility.Visible) Then
+            If Me.IsVisible Then
                 sb.Begin()
             Else
                 sb.Stop()
@@ -95,7 +95,7 @@ Public Class PointProgressBar
         sb.RepeatBehavior = RepeatBehavior.Forever
 
         ' Restart only while visible, matching the visibility handler.
-        If (Me.Visibility = Windows.Visibility.Visible) Then
+        If Me.IsVisible Then
             sb.Begin()
         End If
     End Sub
